@@ -1,7 +1,7 @@
 Imports System.Data.OleDb ' database
 Module Module1
     Dim db_connect As New OleDbConnection
-    Dim db_dataset As OleDbCommand
+    Dim db_command As OleDbCommand
     Dim db_datareader As OleDbDataReader
     Dim login_username As String
     Dim login_password As String
@@ -27,8 +27,8 @@ Module Module1
         Console.Write("Enter your password:")
         login_password = Console.ReadLine()
 
-        db_dataset = New OleDbCommand("SELECT username,password,nickname FROM tbl_users", db_connect)
-        db_datareader = db_dataset.ExecuteReader
+        db_command = New OleDbCommand("SELECT username,password,nickname FROM tbl_users", db_connect)
+        db_datareader = db_command.ExecuteReader
 
         While db_datareader.Read
             If db_datareader.Item("username") = login_username And db_datareader.Item("password") = login_password Then
